@@ -10,6 +10,9 @@ fi
 mkdir -p ~/.config/.mono/httplistener
 openssl x509 -in cert.pem -outform DER -out ~/.config/.mono/httplistener/443.cer
 openssl rsa -in key.pem -outform PVK -pvk-none -out ~/.config/.mono/httplistener/443.pvk 2>/dev/null
+# cert-sync --user replaces the user's stores, but drops a new certificate whose subject an old one
+# shares: they are emptied first.
+rm -rf ~/.config/.mono/certs ~/.config/.mono/new-certs
 cert-sync --quiet --user cert.pem
 grep -q "www.portail-l.example" /etc/hosts || echo "127.0.0.1 www.portail-l.example www.portail-s.example" >> /etc/hosts
 dotnet build portail.vbproj -v q -nologo -o bin/out
