@@ -3,10 +3,16 @@
 # www.portail-s.example, serving this folder; a running one is stopped first.
 set -e
 cd "$(dirname "$0")"
-if [ ! -f cert.pem ]; then
+# Mono's TLS server resets every connection when the key's private exponent is shorter than its
+# modulus (256 bytes): such a key is made again.
+exposant() {
+  openssl rsa -in key.pem -text -noout | awk '/^privateExponent/ {d = 1; next} /^prime1/ {d = 0}
+    d {gsub(/[ :]/, ""); s = s $0} END {sub(/^00/, "", s); print length(s) / 2}'
+}
+until [ -f cert.pem ] && [ "$(exposant)" = 256 ]; do
   openssl req -x509 -newkey rsa:2048 -nodes -keyout key.pem -out cert.pem -days 3650 -subj "/CN=www.portail-l.example" \
     -addext "subjectAltName=DNS:www.portail-l.example,DNS:www.portail-s.example" 2>/dev/null
-fi
+done
 mkdir -p ~/.config/.mono/httplistener
 openssl x509 -in cert.pem -outform DER -out ~/.config/.mono/httplistener/443.cer
 openssl rsa -in key.pem -outform PVK -pvk-none -out ~/.config/.mono/httplistener/443.pvk 2>/dev/null
