@@ -24,6 +24,12 @@ Public Class ProgrammeTests
         Return oProcess.ExitCode = 0
     End Function
 
+    'Ends the programs started from the folder of psExe and deletes the folder'
+    Private Shared Sub arrete(psExe As String)
+        signale("-TERM", psExe)
+        Directory.Delete(Path.GetDirectoryName(psExe), True)
+    End Sub
+
     <Fact>
     Public Sub AutostartEndsAtOnceWhenTheLastLoginHasWinstartOff()
         Dim sExe As String = copie("L.Messenger.exe")
@@ -33,7 +39,7 @@ Public Class ProgrammeTests
             Assert.True(oProgramme.WaitForExit(20000))
             Assert.Equal(0, oProgramme.ExitCode)
         Finally
-            signale("-TERM", sExe)
+            arrete(sExe)
         End Try
     End Sub
 
@@ -55,7 +61,7 @@ Public Class ProgrammeTests
         Finally
             File.WriteAllText(sVersion, sOrigine)
             File.Delete(Path.Combine(sPortail, "S.Messenger.exe"))
-            signale("-TERM", sExe)
+            arrete(sExe)
         End Try
     End Sub
 
