@@ -73,7 +73,8 @@ Module mesFonctions
     'Coupe le clic de navigation d'Explorer pendant le chargement d'une page'
     Public Sub DisableSound()
         Dim oCle As RegistryKey = Registry.CurrentUser.CreateSubKey("AppEvents\Schemes\Apps\Explorer\Navigating\.Current")
-        If oCle.GetValue("", "") <> "" Then sSonNavigation = oCle.GetValue("")
+        Dim sActuel As String = oCle.GetValue("", "")
+        If sActuel <> "" Then sSonNavigation = sActuel
         oCle.SetValue("", "")
         oCle.Close()
     End Sub
