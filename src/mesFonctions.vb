@@ -1,5 +1,6 @@
 Module mesFonctions
 
+    Private Const sCleSon As String = "AppEvents\Schemes\Apps\Explorer\Navigating\.Current"
     Private sSonNavigation As String = ""
 
     Public Function GetValeurINI(psFichier As String, psSection As String, psCle As String) As String
@@ -72,7 +73,7 @@ Module mesFonctions
 
     'Coupe le clic de navigation d'Explorer pendant le chargement d'une page'
     Public Sub DisableSound()
-        Dim oCle As RegistryKey = Registry.CurrentUser.CreateSubKey("AppEvents\Schemes\Apps\Explorer\Navigating\.Current")
+        Dim oCle As RegistryKey = Registry.CurrentUser.CreateSubKey(sCleSon)
         Dim sActuel As String = oCle.GetValue("", "")
         If sActuel <> "" Then sSonNavigation = sActuel
         oCle.SetValue("", "")
@@ -80,7 +81,7 @@ Module mesFonctions
     End Sub
 
     Public Sub EnableSound()
-        Dim oCle As RegistryKey = Registry.CurrentUser.CreateSubKey("AppEvents\Schemes\Apps\Explorer\Navigating\.Current")
+        Dim oCle As RegistryKey = Registry.CurrentUser.CreateSubKey(sCleSon)
         oCle.SetValue("", sSonNavigation)
         oCle.Close()
     End Sub
