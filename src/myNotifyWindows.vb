@@ -211,6 +211,10 @@ Public Class myNotifyWindows
         _nMyNotifyWindowsForm.TopMost = False
 
         _nCompteurNotify = New Timer
+        ' The notice and its timer point at each other, so Close finds the pair it belongs to even
+        ' after Show has run again.
+        _nCompteurNotify.Tag = _nMyNotifyWindowsForm
+        _nMyNotifyWindowsForm.Tag = _nCompteurNotify
         ' showDelay is in milliseconds and must be at least 1, or the Timer throws.
         _nCompteurNotify.Interval = _nShowDelay
         _nCompteurNotify.Enabled = True
@@ -227,11 +231,12 @@ Public Class myNotifyWindows
 
     ''' <summary>
     ''' Both the click path and the timer path end here, and either one disposes the timer, so only
-    ''' one close runs.
+    ''' one close runs. The sender is the notice's timer, or the notice or a label on it.
     ''' </summary>
     Private Sub Close(sender As Object, e As EventArgs)
-        _nCompteurNotify.Dispose()
-        _nMyNotifyWindowsForm.Dispose()
+        Dim oNotice As Form = If(TypeOf sender Is Timer, sender.Tag, sender.FindForm())
+        oNotice.Tag.Dispose()
+        oNotice.Dispose()
     End Sub
 
     Private Sub ShowMe(sender As Object, e As EventArgs)
