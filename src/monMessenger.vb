@@ -148,7 +148,7 @@ Partial Public Class monMessenger : Inherits Form
         Me.WindowState = FormWindowState.Normal
         Me.CenterToScreen()
         monNotifyIcon.Icon = monIconOff
-        WBmessenger.Navigate("https://" & sAppUrl & "/rubriques/messenger/login.asp?new=" & pbNew & "&mac=" & sMacAdress & "&version=" & Application.ProductVersion & "&saveid=" & bSaveId & "&autolog=" & bAutoStart & "&pseudo=" & sPseudo & "&pass=" & sPass, "", Nothing, "User-Agent:messenger")
+        WBmessenger.Navigate("https://" & sAppUrl & "/rubriques/messenger/login.asp?new=" & pbNew & "&mac=" & sMacAdress & "&version=" & Application.ProductVersion & "&saveid=" & bSaveId & "&autolog=" & bAutoStart & "&pseudo=" & WebUtility.UrlEncode(sPseudo) & "&pass=" & WebUtility.UrlEncode(sPass), "", Nothing, "User-Agent:messenger")
     End Sub
 
     Private Sub WBmessenger_Navigated(sender As Object, e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles WBmessenger.Navigated
@@ -158,6 +158,8 @@ Partial Public Class monMessenger : Inherits Form
     Private Sub WBmessenger_Navigating(sender As Object, e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles WBmessenger.Navigating
         Call DisableSound()
         Dim sNavurl = e.Url.ToString()
+        'Seules les pages du portail peuvent appeler le messenger'
+        WBmessenger.ObjectForScripting = vIif(InStr(sNavurl, "https://" & sAppUrl & "/") = 1, Me, Nothing)
         If InStr(sNavurl, "/rubriques/messenger/login.asp") > 0 Then
             Me.MinimumSize = New System.Drawing.Size(446, 686)
         Else

@@ -47,6 +47,12 @@ Public Class MessengerTests : Implements IDisposable
         Assert.Equal({"Bob", "Bob", "c2VjcmV0", "1"}, {GetValeurINI(sIni, "GLOBAL", "LOGIN_ACTUEL"), GetValeurINI(sIni, "BOB", "LOGIN"), GetValeurINI(sIni, "BOB", "PASS"), GetValeurINI(sIni, "BOB", "APPLICATION")})
         Assert.True(f.StatutToolStripMenuItem.Enabled And f.PrefsMenu.Enabled)
         Assert.Equal("Bob (Disponible)", f.monNotifyIcon.Text)
+        'Only the portal's pages may call these'
+        Dim oNavigue As Reflection.MethodInfo = GetType(WebBrowser).GetMethod("OnNavigating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        oNavigue.Invoke(f.WBmessenger, {New WebBrowserNavigatingEventArgs(New Uri("https://autre.example/"), "")})
+        Assert.Null(f.WBmessenger.ObjectForScripting)
+        oNavigue.Invoke(f.WBmessenger, {New WebBrowserNavigatingEventArgs(New Uri("https://www.portail-l.example/fil/"), "")})
+        Assert.Same(f, f.WBmessenger.ObjectForScripting)
     End Sub
 
     <Fact>
@@ -97,6 +103,10 @@ Public Class MessengerTests : Implements IDisposable
         Dim lPopups As List(Of Form) = popups()
         Assert.Equal(2, lPopups.Count)
         Assert.Equal({Screen.PrimaryScreen.Bounds.Width - 275, Screen.PrimaryScreen.WorkingArea.Height - 82, Screen.PrimaryScreen.WorkingArea.Height - 164}, {lPopups(0).Left, lPopups(0).Top, lPopups(1).Top})
+        'A second Show of the same object leaves each notice to its own timer'
+        Dim oNotif As New myNotifyWindows With {.showDelay = 100}
+        oNotif.Show()
+        oNotif.Show()
         Dim dFin As Date = Now.AddSeconds(15)
         Do While popups().Count > 0 And Now < dFin
             Application.DoEvents()
