@@ -86,11 +86,6 @@ Module mesFonctions
         oCle.Close()
     End Sub
 
-    Public Function vIif(pbCondition As Boolean, pvVrai As Object, pvFaux As Object) As Object
-        If pbCondition Then Return pvVrai
-        Return pvFaux
-    End Function
-
     'Le dossier du messenger sur le portail de la fenetre principale'
     Private Function sUrlMessenger() As String
         Return "https://" & DirectCast(My.Application.OpenForms(0), monMessenger).sAppUrl & "/rubriques/messenger/"

@@ -159,7 +159,7 @@ Partial Public Class monMessenger : Inherits Form
         Call DisableSound()
         Dim sNavurl = e.Url.ToString()
         'Seules les pages du portail peuvent appeler le messenger'
-        WBmessenger.ObjectForScripting = vIif(InStr(sNavurl, "https://" & sAppUrl & "/") = 1, Me, Nothing)
+        WBmessenger.ObjectForScripting = IIf(InStr(sNavurl, "https://" & sAppUrl & "/") = 1, Me, Nothing)
         If InStr(sNavurl, "/rubriques/messenger/login.asp") > 0 Then
             Me.MinimumSize = New System.Drawing.Size(446, 686)
         Else
@@ -329,43 +329,43 @@ Partial Public Class monMessenger : Inherits Form
             Case "visite"
                 sTitleInfo = "Nouvelle Visite"
                 sNotifyText = psPseudo & " visite votre profil"
-                myImgTitle = vIif(iAppId = 1, My.Resources.SeductionVisite, My.Resources.JallevelVisite)
+                myImgTitle = IIf(iAppId = 1, My.Resources.SeductionVisite, My.Resources.JallevelVisite)
 
             Case "message"
                 sTitleInfo = "Nouveau Message"
                 sNotifyText = psPseudo & " vous a envoyé un message"
-                myImgTitle = vIif(iAppId = 1, My.Resources.SeductionMess, My.Resources.JallevelMess)
+                myImgTitle = IIf(iAppId = 1, My.Resources.SeductionMess, My.Resources.JallevelMess)
 
             Case "crac"
                 sTitleInfo = "Nouveau Crac"
                 sNotifyText = psPseudo & " viens de craquer sur vous"
-                myImgTitle = vIif(iAppId = 1, My.Resources.SeductionCrac, My.Resources.JallevelCrac)
+                myImgTitle = IIf(iAppId = 1, My.Resources.SeductionCrac, My.Resources.JallevelCrac)
 
             Case "partage"
                 sTitleInfo = "Nouveau partage"
                 sNotifyText = psPseudo & " viens de vous partager ses photos"
-                myImgTitle = vIif(iAppId = 1, My.Resources.SeductionPartage, My.Resources.JallevelPartage)
+                myImgTitle = IIf(iAppId = 1, My.Resources.SeductionPartage, My.Resources.JallevelPartage)
 
             Case "ami"
                 sTitleInfo = "Nouvel ami"
                 sNotifyText = psPseudo & " viens de vous ajouter dans ses amis"
-                myImgTitle = vIif(iAppId = 1, My.Resources.SeductionAmi, My.Resources.JallevelAmi)
+                myImgTitle = IIf(iAppId = 1, My.Resources.SeductionAmi, My.Resources.JallevelAmi)
 
             Case "invitation"
                 sTitleInfo = "Demande de tChat"
                 sNotifyText = psPseudo & " veux discuter avec vous"
-                myImgTitle = vIif(iAppId = 1, My.Resources.SeductionInvitation, My.Resources.JallevelInvitation)
+                myImgTitle = IIf(iAppId = 1, My.Resources.SeductionInvitation, My.Resources.JallevelInvitation)
 
             Case "interet"
                 sTitleInfo = "Nouvel intérêt mutuel"
                 sNotifyText = "Vous intéressez un membres pour lequel vous avez voté"
-                myImgTitle = vIif(iAppId = 1, My.Resources.SeductionInteret, My.Resources.JallevelInteret)
+                myImgTitle = IIf(iAppId = 1, My.Resources.SeductionInteret, My.Resources.JallevelInteret)
 
             Case "annonce", "contacteur"
                 psPseudo = ""
                 sTitleInfo = "Information"
                 sNotifyText = psMsg
-                myImgTitle = vIif(iAppId = 1, My.Resources.SeductionAnnonce, My.Resources.JallevelAnnonce)
+                myImgTitle = IIf(iAppId = 1, My.Resources.SeductionAnnonce, My.Resources.JallevelAnnonce)
 
             Case Else
                 Exit Sub
