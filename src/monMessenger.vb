@@ -255,18 +255,18 @@ Partial Public Class monMessenger : Inherits Form
     End Sub
 
     Private Sub testConn_Tick(sender As System.Object, e As System.EventArgs) Handles testConn.Tick
-        Dim bConnected As Integer
+        Dim iConnexion As Integer
 
-        If My.Computer.Network.IsAvailable = False Then bConnected = 0 Else bConnected = CheckConnection()
+        If My.Computer.Network.IsAvailable = False Then iConnexion = 0 Else iConnexion = CheckConnection()
 
         monNotifyIcon.Icon = monIconOff
 
-        If bConnected = 1 Then
+        If iConnexion = 1 Then
             'Actalisation ok, on ouvre le messenger'
             testConn.Enabled = False
             OuvrirToolStripMenuItem.Enabled = True
             loadLogging(False)
-        ElseIf bConnected = 2 Then
+        ElseIf iConnexion = 2 Then
             'Perte de connexion ou mise a jour disponnible'
             testConn.Enabled = False
             monNotifyIcon.Visible = False
