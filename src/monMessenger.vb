@@ -116,8 +116,8 @@ Partial Public Class monMessenger : Inherits Form
 
         sMacAdress = getMacAddress()
 
-        Dim s = System.Environment.GetCommandLineArgs()
-        If s.Length > 1 Then sStart = s(1).ToString.Replace("-", "")
+        Dim sArgs = System.Environment.GetCommandLineArgs()
+        If sArgs.Length > 1 Then sStart = sArgs(1).Replace("-", "")
     
         If bWinStart = False And sStart = "autostart" Then
             monNotifyIcon.Visible = False
