@@ -75,7 +75,7 @@ Partial Public Class monMessenger : Inherits Form
     End Sub
 
     Private Sub monMessenger_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason.ToString() = "UserClosing" Then
+        If e.CloseReason = CloseReason.UserClosing Then
             Me.Hide()
             e.Cancel = True
         End If
