@@ -458,7 +458,7 @@ Partial Public Class monMessenger : Inherits Form
     End Sub
 
     Private Sub soundMenu_Click(sender As System.Object, e As System.EventArgs) Handles soundMenu.Click
-        soundMenu.Checked = soundMenu.Checked Xor True
+        soundMenu.Checked = Not soundMenu.Checked
         WBmessenger.Document.InvokeScript("eval", New Object() {"$('#cometchat_soundnotifications').click()"})
     End Sub
 
